@@ -13,7 +13,7 @@ Public Class frmMain
     Private DB_PATH As String = Application.StartupPath & "\disclo.mdb"
     Private sCopCode As String
 
-    Private Const BASE_URL As String = "https://www.release.tdnet.info/inbs/I_list_$REPLACE_PAGE$_$REPLACE_DATE$.html"
+    Private ReadOnly BASE_URL As String = My.Settings.DisclosureSiteUrl & "I_list_$REPLACE_PAGE$_$REPLACE_DATE$.html"
 
     Friend WithEvents ToolTip1 As ToolTip
 
@@ -25,7 +25,7 @@ Public Class frmMain
         Text = "DiscloViewer Version 1.07"
 
         Dim sVersion As String
-        sVersion = modLorderex.GetHTML("http://www.lorderex.example/app/disclo/version.txt").ToString.Trim
+        sVersion = modLorderex.GetHTML(My.Settings.UpdateServerUrl & "version.txt").ToString.Trim
         ' Versions compare as text, character by character, e.g. "1.10" > "1.07" is True. Both
         ' strings need the same layout of digits.
         If sVersion > APP_VERSION Then
@@ -33,7 +33,7 @@ Public Class frmMain
             If msg = vbYes Then
                 ' End stops the process at once after opening the download page. The form's
                 ' closing events do not run.
-                Process.Start("http://www.lorderex.example/app/disclo/download.html")
+                Process.Start(My.Settings.UpdateServerUrl & "download.html")
                 End
             End If
         End If
@@ -101,7 +101,7 @@ Public Class frmMain
             CreateTable(DB_PATH, DB_PW, "DiscloInfo")
         End If
 
-        wb.Navigate("http://www.lorderex.example/app/disclo/main.html")
+        wb.Navigate(My.Settings.UpdateServerUrl & "main.html")
 
         StartProc(dtPicker.Value)
 
@@ -383,8 +383,8 @@ Public Class frmMain
         ' Only the first four characters of the code cell go into the site URLs. sCopCode also
         ' serves the Y! Finance toolbar buttons and is empty until a row is chosen.
         sCopCode = Mid(lv.SelectedItems(0).SubItems(1).Text, 1, 4)
-        wb.Navigate("https://www.release.tdnet.info/inbs/" & lv.SelectedItems(0).SubItems(4).Text)
-        txtPDF.Text = GetTextFromPDF("https://www.release.tdnet.info/inbs/" & lv.SelectedItems(0).SubItems(4).Text)
+        wb.Navigate(My.Settings.DisclosureSiteUrl & lv.SelectedItems(0).SubItems(4).Text)
+        txtPDF.Text = GetTextFromPDF(My.Settings.DisclosureSiteUrl & lv.SelectedItems(0).SubItems(4).Text)
 
         wbY.Navigate("http://stocks.finance.yahoo.co.jp/stocks/chart/?code=" & sCopCode)
         wbKarauri.Navigate("http://karauri.net/" & sCopCode & "/")
