@@ -28,8 +28,8 @@ Public Class frmMain
         sVersion = modLorderex.GetHTML(My.Settings.UpdateServerUrl & "version.txt").ToString.Trim
         ' Versions compare as text, character by character, e.g. "1.10" > "1.07" is True. Both
         ' strings need the same layout of digits.
-        If sVersion > APP_VERSION Then
-            Dim msg As Integer = MsgBox("最新版のDiscloViewerがあります。ダウンロードしますか？", vbYesNo + vbCritical + vbQuestion, "バージョンチェック")
+        If Mid(sVersion, 1, 5) <> "ERROR" And sVersion > APP_VERSION Then
+            Dim msg As Integer = MsgBox("最新版のDiscloViewerがあります。ダウンロードしますか？", vbYesNo + vbQuestion, "バージョンチェック")
             If msg = vbYes Then
                 ' End stops the process at once after opening the download page. The form's
                 ' closing events do not run.
@@ -161,21 +161,21 @@ Public Class frmMain
         ' when stored in the Integer, e.g. 230 items: 2.3 + 1 = 3.3, stored as 3 pages.
         datacnt = (datacnt / 100) + 1
 
-        SetPageInfoFromHTML(src)
+        SetPageInfoFromHTML(src, dd)
 
         For i = 2 To datacnt
             ' DoEvents lets timer ticks and keyword edits run here, so StartProc or SetFilter can
             ' start again before this loop ends.
             Application.DoEvents()
             src = GetPageHTML(i, dd)
-            SetPageInfoFromHTML(src)
+            SetPageInfoFromHTML(src, dd)
         Next
 
         SetFilter()
 
     End Sub
 
-    Private Sub SetPageInfoFromHTML(ByVal src As String)
+    Private Sub SetPageInfoFromHTML(ByVal src As String, dd As Date)
         'H27/05/21 09:00~
         Dim idx As Integer = 0
         Dim kjTime As String = ""
@@ -216,11 +216,11 @@ Public Class frmMain
             src = Mid(src, idx, src.Length - idx)
 
             ' Rows already in lvList with the same time text, code, name and title are skipped, so
-            ' a re-poll adds only new disclosures. The date part comes from dtPicker, unpadded,
+            ' a re-poll adds only new disclosures. The date part is the page's date dd, unpadded,
             ' e.g. "2015/5/21 09:00".
-            If CheckDuplication2(CStr(dtPicker.Value.Year) & "/" & CStr(dtPicker.Value.Month) & "/" & CStr(dtPicker.Value.Day) & " " & kjTime.Trim, kjCode.Trim, kjName.Trim, varArr(1).Trim) = False Then
+            If CheckDuplication2(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim, kjCode.Trim, kjName.Trim, varArr(1).Trim) = False Then
                 Dim LVItem As ListViewItem
-                LVItem = lvList.Items.Add(CStr(dtPicker.Value.Year) & "/" & CStr(dtPicker.Value.Month) & "/" & CStr(dtPicker.Value.Day) & " " & kjTime.Trim)
+                LVItem = lvList.Items.Add(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim)
                 LVItem.SubItems.Add(kjCode.Trim)
                 LVItem.SubItems.Add(kjName.Trim)
                 LVItem.SubItems.Add(varArr(1).Trim)
@@ -237,7 +237,7 @@ Public Class frmMain
 
             If ADMIN_MODE = 1 Then
                 'DB既存レコードの重複チェック
-                If CheckDuplication(CStr(dtPicker.Value.Year) & "/" & CStr(dtPicker.Value.Month) & "/" & CStr(dtPicker.Value.Day) & " " & kjTime.Trim, kjCode.Trim, varArr(1).Trim) = False Then
+                If CheckDuplication(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim, kjCode.Trim, varArr(1).Trim) = False Then
 
                     If 1 = 1 Then
 
@@ -257,7 +257,7 @@ Public Class frmMain
                         ' Seconds are appended, e.g. "2015/5/21 09:00:00". Both this and
                         ' CheckDuplication pass the time through FORMAT with the same pattern.
                         ' Single quotes are doubled for the Access string literals.
-                        sSQL = sSQL & "FORMAT('" & CStr(dtPicker.Value.Year) & "/" & CStr(dtPicker.Value.Month) & "/" & CStr(dtPicker.Value.Day) & " " & kjTime.Trim.Replace("'", "''") & ":00','yyyy/MM/dd HH:mm:ss'),"
+                        sSQL = sSQL & "FORMAT('" & CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim.Replace("'", "''") & ":00','yyyy/MM/dd HH:mm:ss'),"
                         sSQL = sSQL & "'" & kjCode.Trim.Replace("'", "''") & "',"
                         sSQL = sSQL & "'" & kjName.Trim.Replace("'", "''") & "',"
                         sSQL = sSQL & "'" & varArr(1).Trim.Replace("'", "''") & "',"

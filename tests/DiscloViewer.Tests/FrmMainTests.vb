@@ -50,6 +50,22 @@ Public Class FrmMainTests
             Assert.Equal("2025/3/3 09:00", times(0))
             Assert.Equal(times.OrderBy(Function(t) t, StringComparer.Ordinal), times)
         End Using
+
+        ' Going back a day while page 2 of 2025/3/3 is loading keeps that page under 2025/3/3.
+        WriteDay(#2025-03-02#, Rows(2))
+        Using f As frmMain = OpenMain()
+            Using switcher As New Timer With {.Interval = 1}
+                AddHandler switcher.Tick, Sub()
+                                              switcher.Stop()
+                                              f.cmdYesterday.PerformClick()
+                                          End Sub
+                switcher.Start()
+                f.dtPicker.Value = #2025-03-03#
+            End Using
+            Assert.Equal({"2025/3/2 09:00", "2025/3/2 09:01"}, Column(f, 0))
+            f.cmdTomorrow.PerformClick()
+            Assert.Equal(150, f.lvFilter.Items.Count)
+        End Using
     End Sub
 
     <Fact>
@@ -156,7 +172,7 @@ Public Class FrmMainTests
     End Sub
 
     <Fact>
-    Public Sub UpdateCheckDoesNotPromptWhenTheVersionIsCurrent()
+    Public Sub UpdateCheckDoesNotPromptWhenTheVersionIsCurrentOrTheServerIsDown()
         Dim prompted As Boolean = False
         Using guard As New Timer With {.Interval = 3000}
             ' A prompt is modal; this closes it and records that it came.
@@ -169,6 +185,12 @@ Public Class FrmMainTests
             Using f As frmMain = OpenMain()
                 Assert.Equal("DiscloViewer Version 1.07", f.Text)
             End Using
+            DiscloViewer.My.MySettings.Default("UpdateServerUrl") = "http://127.0.0.1:" & StubFixture.FreePort() & "/"
+            Try
+                OpenMain().Dispose()
+            Finally
+                DiscloViewer.My.MySettings.Default("UpdateServerUrl") = stub.Url
+            End Try
         End Using
         Assert.False(prompted)
     End Sub
