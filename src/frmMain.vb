@@ -22,7 +22,7 @@ Public Class frmMain
         ' IE11 mode. A renamed executable loses the setting.
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", "DiscloViewer.exe", "11000", Microsoft.Win32.RegistryValueKind.DWord)
 
-        Text = "DiscloViewer Version 1.07"
+        Text = "DiscloViewer Version " & APP_VERSION
 
         Dim sVersion As String
         sVersion = modLorderex.GetHTML(My.Settings.UpdateServerUrl & "version.txt").ToString.Trim
