@@ -25,7 +25,7 @@ Public Class frmMain
         Text = "DiscloViewer Version " & APP_VERSION
 
         Dim sVersion As String
-        sVersion = modLorderex.GetHTML(My.Settings.UpdateServerUrl & "version.txt").ToString.Trim
+        sVersion = modLorderex.GetHTML(My.Settings.UpdateServerUrl & "version.txt").Trim
         ' Versions compare as text, character by character, e.g. "1.10" > "1.07" is True. Both
         ' strings need the same layout of digits.
         If Mid(sVersion, 1, 5) <> "ERROR" And sVersion > APP_VERSION Then
