@@ -218,7 +218,7 @@ Public Class frmMain
             ' Rows already in lvList with the same time text, code, name and title are skipped, so
             ' a re-poll adds only new disclosures. The date part is the page's date dd, unpadded,
             ' e.g. "2015/5/21 09:00".
-            If CheckDuplication2(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim, kjCode.Trim, kjName.Trim, varArr(1).Trim) = False Then
+            If CheckListDuplication(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim, kjCode.Trim, kjName.Trim, varArr(1).Trim) = False Then
                 Dim LVItem As ListViewItem
                 LVItem = lvList.Items.Add(CStr(dd.Year) & "/" & CStr(dd.Month) & "/" & CStr(dd.Day) & " " & kjTime.Trim)
                 LVItem.SubItems.Add(kjCode.Trim)
@@ -283,7 +283,7 @@ Public Class frmMain
     ''' Returns True on the first lvList row with equal time, code, name and title. Callers must
     ''' pass trimmed text built exactly as it was stored.
     ''' </summary>
-    Private Function CheckDuplication2(sTime As String, sCode As String, sName As String, sTitle As String)
+    Private Function CheckListDuplication(sTime As String, sCode As String, sName As String, sTitle As String)
         Dim flg As Object = False
         Dim i As Integer
 
