@@ -150,13 +150,13 @@ Public Class frmMain
             Exit Sub
         End If
 
-        Dim totalpage As String = ""
+        Dim totalcount As String = ""
         Dim datacnt As Integer = 0
-        totalpage = GetValuesFromHTML(src, "<div class=""kaijiSum"">", "<")
-        totalpage = GetValuesFromHTML(totalpage, "全", "件")
+        totalcount = GetValuesFromHTML(src, "<div class=""kaijiSum"">", "<")
+        totalcount = GetValuesFromHTML(totalcount, "全", "件")
         ' If the count text cannot be converted, Resume Next skips this assignment, datacnt stays
         ' 0 and only page 1 is read.
-        datacnt = CInt(totalpage)
+        datacnt = CInt(totalcount)
         ' The site lists 100 items per page. The division is floating point and the sum is rounded
         ' when stored in the Integer, e.g. 230 items: 2.3 + 1 = 3.3, stored as 3 pages.
         datacnt = (datacnt / 100) + 1
